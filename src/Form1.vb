@@ -72,7 +72,9 @@ Public Class Form1
         Form2.PictureBox1.Image = pic
         Form2.Button3.Text = "追加取得"
         Form2.Opacity = 1
-        Me.Hide()
+        ' Closed, not hidden: under Mono a hidden form is not maximized again by the next capture,
+        ' so each capture makes Form1 anew.
+        Me.Close()
 
     End Sub
 End Class

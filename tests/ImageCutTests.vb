@@ -56,15 +56,21 @@ Public Class ImageCutTests
         Return text
     End Function
 
-    ' Presses 画面取得, drags from (x1, y1) to (x2, y2) on Form1's shot and returns the shot.
-    Private Shared Function Capture(ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer) As Bitmap
-        Form2.Button3.PerformClick()
-        Dim shot As Bitmap = Form1.PictureBox1.Image
+    ' Drags from (x1, y1) to (x2, y2) on Form1's shot and returns the shot.
+    Private Shared Function Drag(ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer) As Bitmap
+        Dim box As PictureBox = Form1.PictureBox1
+        Dim shot As Bitmap = box.Image
         For Each e As String In {"Down", "Move", "Up"}
             Dim args As New MouseEventArgs(MouseButtons.Left, 1, If(e = "Down", x1, x2), If(e = "Down", y1, y2), 0)
-            GetType(Control).GetMethod("OnMouse" & e, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form1.PictureBox1, {args})
+            GetType(Control).GetMethod("OnMouse" & e, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {args})
         Next
         Return shot
+    End Function
+
+    ' Presses 画面取得, drags on the shot and returns the shot.
+    Private Shared Function Capture(ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer) As Bitmap
+        Form2.Button3.PerformClick()
+        Return Drag(x1, y1, x2, y2)
     End Function
 
     ' Asserts that the part of picture at (x, y) holds the pixels of rect in shot.
@@ -118,14 +124,15 @@ Public Class ImageCutTests
                 Assert.Equal(New Size(40, 30), first.Size)
                 AssertPart(first, 0, 0, shot, New Rectangle(10, 20, 40, 30))
                 Assert.Equal(1.0, Form2.Opacity)
-                Assert.False(Form1.Visible)
+                Assert.Empty(Application.OpenForms.OfType(Of Form1))
                 Assert.Equal("追加取得", Form2.Button3.Text)
 
                 ' Dragged up and to the left this time.
-                shot = Capture(100, 90, 40, 70)
+                Form2.Button3.PerformClick()
                 Assert.Matches("^w\\telnerex_\d{14}\.jpg$", Path.GetFileName(Directory.GetFiles(root, "*_2*").Single()))
                 Assert.Equal(New Size(40, 50), Image.FromFile(Environment.CurrentDirectory & "\telnerex_Cursor.jpg").Size)
                 Assert.NotEqual(Cursors.Cross, Form1.Cursor)
+                shot = Drag(100, 90, 40, 70)
                 Dim joined As Bitmap = Form2.PictureBox1.Image
                 Assert.Equal(New Size(60, 50), joined.Size)
                 AssertPart(joined, 0, 0, first, New Rectangle(0, 0, 40, 30))
@@ -190,7 +197,9 @@ Public Class ImageCutTests
                     End If
                 Next
                 Process.Start("xdotool", steps).WaitForExit(30000)
-                Assert.True(program.WaitForExit(30000))
+                Dim ended As Boolean = program.WaitForExit(30000)
+                If Not ended Then program.Kill()
+                Assert.True(ended)
                 Assert.Empty(Directory.GetFiles(root))
             End Sub, False)
     End Sub
