@@ -127,11 +127,11 @@ Public Class ImageCutTests
                 Assert.Empty(Application.OpenForms.OfType(Of Form1))
                 Assert.Equal("追加取得", Form2.Button3.Text)
 
-                ' Dragged up and to the left this time.
                 Form2.Button3.PerformClick()
                 Assert.Matches("^w\\telnerex_\d{14}\.jpg$", Path.GetFileName(Directory.GetFiles(root, "*_2*").Single()))
                 Assert.Equal(New Size(40, 50), Image.FromFile(Environment.CurrentDirectory & "\telnerex_Cursor.jpg").Size)
                 Assert.NotEqual(Cursors.Cross, Form1.Cursor)
+                ' Dragged up and to the left this time.
                 shot = Drag(100, 90, 40, 70)
                 Dim joined As Bitmap = Form2.PictureBox1.Image
                 Assert.Equal(New Size(60, 50), joined.Size)
