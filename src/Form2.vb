@@ -51,7 +51,7 @@ Public Class Form2
                 str_DATETIME = Date.Now
 
                 ' Named to the second, so two captures within one second share a file name.
-                PictureBox1.Image.Save(Environment.CurrentDirectory & "\telnerex_" & str_DATETIME.ToString("yyyyMMddHHmmss") & ".jpg")
+                PictureBox1.Image.Save(Environment.CurrentDirectory & "\telnerex_" & str_DATETIME.ToString("yyyyMMddHHmmss") & ".jpg", ImageFormat.Jpeg)
 
                 Dim bmp As New Bitmap(PictureBox1.Image)
                 Dim gra As Graphics
@@ -72,7 +72,7 @@ Public Class Form2
                     End With
 
                     gra.DrawImage(bmp, 0, 0, rect, GraphicsUnit.Pixel)
-                    PictureBox3.Image.Save(Environment.CurrentDirectory & "\telnerex_Cursor.jpg")
+                    PictureBox3.Image.Save(Environment.CurrentDirectory & "\telnerex_Cursor.jpg", ImageFormat.Jpeg)
 
                     bmp.Dispose()
                     gra.Dispose()
@@ -88,10 +88,12 @@ Public Class Form2
                     End With
 
                     gra.DrawImage(bmp, 0, 0, rect, GraphicsUnit.Pixel)
-                    PictureBox3.Image.Save(Environment.CurrentDirectory & "\telnerex_Cursor.jpg")
+                    PictureBox3.Image.Save(Environment.CurrentDirectory & "\telnerex_Cursor.jpg", ImageFormat.Jpeg)
 
                     bmp.Dispose()
                     gra.Dispose()
+                Else
+                    bmp.Dispose()
                 End If
 
             End If

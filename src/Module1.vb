@@ -32,7 +32,9 @@ Module Module1
 					    New System.Drawing.Rectangle(0, 0, img.Width, img.Height), _ 
 					    System.Drawing.GraphicsUnit.Pixel) 
 				End Using
+				g_V.Dispose()
 				Form1.Cursor=New Cursor(pic_V.GetHicon())
+				pic_V.Dispose()
 			ElseIf Form2.RadioButton2.Checked = True Then		
 				' Horizontal guide: as wide as the reference image, 32 pixels tall.
 				Dim pic_H As New Bitmap(Form2.PictureBox3.Image.Width, 32) 
@@ -44,7 +46,9 @@ Module Module1
 					    New System.Drawing.Rectangle(0, 0, img.Width, img.Height), _ 
 					    System.Drawing.GraphicsUnit.Pixel) 
 				End Using
+				g_H.Dispose()
 				Form1.Cursor=New Cursor(pic_H.GetHicon())
+				pic_H.Dispose()
 			End If
 		End If
 	End Sub
