@@ -47,11 +47,8 @@ Public Class Form2
                 Label1.Text = PictureBox1.Image.Height
                 Label2.Text = PictureBox1.Image.Width
 
-                Dim str_DATETIME As Date
-                str_DATETIME = Date.Now
-
                 ' Named to the second, so two captures within one second share a file name.
-                PictureBox1.Image.Save(Environment.CurrentDirectory & "\telnerex_" & str_DATETIME.ToString("yyyyMMddHHmmss") & ".jpg", ImageFormat.Jpeg)
+                PictureBox1.Image.Save(Environment.CurrentDirectory & "\telnerex_" & Date.Now.ToString("yyyyMMddHHmmss") & ".jpg", ImageFormat.Jpeg)
 
                 Dim bmp As New Bitmap(PictureBox1.Image)
                 Dim gra As Graphics
