@@ -109,15 +109,9 @@ Public Class Form2
 
     Private Sub PictureBox1_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
 
-        Dim x As Integer
-        Dim y As Integer
-
         With Me.PointToClient(Cursor.Position)
-            x = .X
-            y = .Y
+            Label3.Text = .X & ", " & .Y
         End With
-
-        Label3.Text = x & ", " & y
 
 
     End Sub
